@@ -141,7 +141,7 @@ Public Class Form_Config
         ' Each subfolder of DAT_Path & "skins" is one skin, listed by its last path segment.
         ' GetDirectories throws if the skins folder does not exist.
         For Each my_Dir In IO.Directory.GetDirectories(DAT_Path & "skins")
-            Me.ComboBox_Skins.Items.Add(Mid(my_Dir, InStrRev(my_Dir, "\") + 1))
+            Me.ComboBox_Skins.Items.Add(IO.Path.GetFileName(my_Dir))
         Next
 
         ' A skin name not in the list leaves the box empty. A match raises SelectedIndexChanged

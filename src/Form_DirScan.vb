@@ -23,7 +23,7 @@ Public Class Form_DirScan
 
         Dim curr As String
         ' Kept so it can be restored after the loop has switched the current playlist.
-        curr = Config_Read("currentPlaylist", "", False) 'aktuellen puffern
+        curr = PLS_Current 'aktuellen puffern
 
         Dim reader As New System.IO.StreamReader(PLS_Playlist)
         Dim line As String = ""
@@ -155,7 +155,7 @@ Public Class Form_DirScan
 
     ''' <summary>
     ''' Writes the non-empty lines of DAT_Playlist to DAT_PlaylistShuffle in random order, then
-    ''' resets LastPlayed to 0.
+    ''' resets the playlist's "_lastPlayed" to 0, so the next track is the first of the new order.
     ''' </summary>
     Public Function ShuffleMP3() As Boolean
         Dim ProgressCount As Double
@@ -209,7 +209,7 @@ Public Class Form_DirScan
         writerPlaylist.Close()
 
         ' set counter
-        Config_Save("LastPlayed", "0", "", False, False)
+        Config_Save(PLS_Current & "_lastPlayed", "0", PLS_LastPlayed, False, False)
 
         LoadMusicPlaylist()
     End Function

@@ -119,7 +119,7 @@ Public Class Form_MP3
 
     Private Sub Form_MP3_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
-        Init_Data()                                                                         'Inizializza le variabili globali
+        Init_PRG_Data(Application.ExecutablePath) : Init_Player_Data()                                                                         'Inizializza le variabili globali
 
         ' The form stays transparent until fadeForm below, after layout and position are set.
         Me.Opacity = 0
@@ -208,7 +208,7 @@ Public Class Form_MP3
             End Try
         End If
 
-        Me.Text = "Shuffle Music Player v" & DAT_Version
+        Me.Text = "Shuffle Music Player v" & PRG_Version
         Label_Music.Text = Me.Text
         Label_Time.Text = "00:00"
 
@@ -222,7 +222,7 @@ Public Class Form_MP3
         ' it is closed, and no playlist is loaded.
         If Not IO.File.Exists(DAT_MP3Dir) Then
             MessageBox.Show("Welcome! To add music, simply select the directories in the config screen." & vbNewLine & vbNewLine & _
-                            "Remember: to access again che config section, right click on the program window and select 'config'.", DAT_PrgName, MessageBoxButtons.OK)
+                            "Remember: to access again che config section, right click on the program window and select 'config'.", PRG_Name, MessageBoxButtons.OK)
             Show_Config(False)
         Else
 
@@ -247,7 +247,7 @@ Public Class Form_MP3
             LoadMusicBlacklist()
         End If
 
-        If Config_Read("checkUpdate", "") = "Y" Then CheckUpdate(True)                          'In caso, controlla l'aggiornamento
+        If Config_Read("checkUpdate", "") = "Y" Then WEB_CheckUpdate(True, Nothing)                          'In caso, controlla l'aggiornamento
         ' Help shows unless showHelp is exactly "N".
         If Config_Read("showHelp", "") <> "N" Then Form_Help.Show()                             'Mostra il box dell'help, se richiesto
 
@@ -611,7 +611,7 @@ Public Class Form_MP3
         End If
 
         If MP3_Playlist.Count = 0 Then                                                      'Se non c'è musica, lo segnalo
-            MessageBox.Show("No music found! To add music, simply select the directories in the config screen.", DAT_PrgName, MessageBoxButtons.OK)
+            MessageBox.Show("No music found! To add music, simply select the directories in the config screen.", PRG_Name, MessageBoxButtons.OK)
             Show_Config(False)
             ' If the config screen closed without adding music, nothing plays.
             If MP3_Playlist.Count = 0 Then Exit Sub
@@ -710,7 +710,7 @@ Public Class Form_MP3
             Try
                 ' Must run before my_UltraID3 is released below. Only the first picture frame is
                 ' used, and any failure leaves no cover.
-                COVER_PictureFrames = my_UltraID3.ID3v23Tag.Frames.GetFrames(HundredMilesSoftware.UltraID3Lib.MultipleInstanceFrameTypes.Picture)
+                COVER_PictureFrames = my_UltraID3.ID3v23Tag.Frames.GetFrames(HundredMilesSoftware.UltraID3Lib.MultipleInstanceFrameTypes.AttachedPicture)
                 If COVER_PictureFrames.Count > 0 Then COVER_CurrentPictureFrame = COVER_PictureFrames(0) Else COVER_CurrentPictureFrame = Nothing
             Catch exp3 As Exception
                 COVER_CurrentPictureFrame = Nothing
@@ -764,7 +764,7 @@ Public Class Form_MP3
     End Sub
 
     Private Sub ToolStripMenuItem_CkUpd_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItem_CkUpd.Click
-        CheckUpdate(False)
+        WEB_CheckUpdate(False, Nothing)
     End Sub
 
     Private Sub ToolStripMenuItem_Help_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItem_Help.Click

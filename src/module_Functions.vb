@@ -250,15 +250,16 @@ Module Module_Functions
     ''' </summary>
     Public Function Load_Background(ByRef my_Image As Image, ByVal my_ImageFile As String) As Boolean
         Try
-            Dim my_Image_File As String = DAT_Path & my_ImageFile
+            Dim my_Image_File As String = (DAT_Path & my_ImageFile).Replace("\"c, IO.Path.DirectorySeparatorChar)
             If IO.File.Exists(my_Image_File & ".jpg") Then my_Image = Image.FromFile(my_Image_File & ".jpg") : Return (True)
             If IO.File.Exists(my_Image_File & ".png") Then my_Image = Image.FromFile(my_Image_File & ".png") : Return (True)
             'Si no existe imagen pasamos a utilizar la por defecto
             Dim my_Image_Default As String = Config_Read("backgroundDefault", "", False)
             If my_Image_Default = "" Then my_Image_Default = "background.png" : Config_Save("backgroundDefault", "background.png", "", False, False)
-            If IO.File.Exists(DAT_Path & my_Image_Default) Then
+            my_Image_Default = (DAT_Path & my_Image_Default).Replace("\"c, IO.Path.DirectorySeparatorChar)
+            If IO.File.Exists(my_Image_Default) Then
                 ' Image.FromFile keeps the file locked while the image is alive.
-                my_Image = Image.FromFile(DAT_Path & my_Image_Default)
+                my_Image = Image.FromFile(my_Image_Default)
             Else
                 my_Image = Nothing
             End If
