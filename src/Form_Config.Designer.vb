@@ -748,7 +748,7 @@ Partial Class Form_Config
         Me.Name = "Form_Config"
         Me.ShowIcon = False
         Me.ShowInTaskbar = False
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.Text = "Form_Config"
         Me.TopMost = True
         Me.GroupBox1.ResumeLayout(False)

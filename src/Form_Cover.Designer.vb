@@ -101,7 +101,7 @@ Partial Class Form_Cover
         Me.Name = "Form_Cover"
         Me.ShowIcon = False
         Me.ShowInTaskbar = False
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.TopMost = True
         CType(Me.PictureBox_Cover, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)

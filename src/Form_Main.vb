@@ -107,6 +107,10 @@ Public Class Form_Main
         'Global
         Dim x_GLB As String = ""
         Dim y_GLB As String = ""
+        ' Mono raises Load again when ShowInTaskbar recreates the handle: run it once.
+        Static x_Loaded As Boolean
+        If x_Loaded Then Exit Sub
+        x_Loaded = True
 
         '==========================================
         ' Initialize application data
