@@ -20,6 +20,15 @@ Public MustInherit Class PlayerTest
     Private my_Site As Net.HttpListener
     Private ReadOnly my_Answer As New Timer With {.Interval = 50}
 
+    Shared Sub New()
+        ' Mono may still paint a window that a test has disposed: that error belongs to the test's
+        ' teardown, and unhandled it would end the next test's windows. Any other error is thrown.
+        AddHandler Application.ThreadException,
+            Sub(sender, e)
+                If Not TypeOf e.Exception Is ObjectDisposedException Then Throw e.Exception
+            End Sub
+    End Sub
+
     Protected Sub New()
         ' GA_Send drops every hit past GA_Max_Threads, so no test sends statistics out.
         GA_Active_Threads = GA_Max_Threads + 1
@@ -175,10 +184,13 @@ Public MustInherit Class PlayerTest
     Public Sub Dispose() Implements IDisposable.Dispose
         my_Answer.Dispose()
         If my_Site IsNot Nothing Then my_Site.Close()
+        ' The tray icon is taken down first, while the display is there: Mono's finalizer of a
+        ' tray icon that showed a balloon would reach for it after the run.
+        Main.NotifyIcon_Music.Visible = False
+        Main.Dispose()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
             f.Dispose()
         Next
-        Main.Dispose()
         Try
             Directory.Delete(Dir, True)
         Catch ex As Exception
