@@ -48,7 +48,11 @@ Public Class PlaylistTests
 
     <Fact>
     Public Sub Options_remove_an_entry_and_delete_a_playlist_with_its_files()
+        Dim a As String = Track("a.wav", title:="Song A")
+        IO.File.WriteAllLines(DAT_MP3Dir, {a})
         IO.File.WriteAllLines(PLS_Playlist, {"Music", "Rock"})
+        Config_Save("currentPlaylist", "Rock")
+        Init_Playlist()
         Dim rock As String = DAT_PathPlaylist & "Rock_"
         IO.File.WriteAllLines(rock & "dirs.lst", {"/x", "/y"})
         IO.File.WriteAllText(rock & "shuffle.lst", "/x/a.wav")
@@ -64,6 +68,11 @@ Public Class PlaylistTests
         cfg.Button_Delete_Playlist.PerformClick()
         Assert.False(IO.File.Exists(rock & "dirs.lst") Or IO.File.Exists(rock & "shuffle.lst"))
         Assert.Equal({"Music"}, IO.File.ReadAllLines(PLS_Playlist))
+        ' Deleting the playlist in use makes the default one current after Close.
+        cfg.Button_Playlist_Close.PerformClick()
+        Assert.Equal({"Music", "Music"}, {PLS_Current, Config_Read("currentPlaylist")})
+        Main.ToolStripMenuItem_Play.PerformClick()
+        Assert.Equal("Song A", DAT_ID3_Name)
     End Sub
 
     <Fact>
