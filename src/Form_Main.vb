@@ -1049,7 +1049,7 @@ omitProgram:
         Form_Donate.Show()
     End Sub
 
-    Private Sub NotifyIcon_Music_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles NotifyIcon_Music.Click
+    Private Sub NotifyIcon_Music_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles NotifyIcon_Music.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Me.Visible = True
             ' Switching TopMost on and back off brings the bar to the front without changing the

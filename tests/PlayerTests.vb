@@ -160,5 +160,7 @@ Public Class PlayerTests
         Assert.Equal({"40", "70"}, {Config_Read("positionX"), Config_Read("positionY")})
         Click(Main.IMG_Close)
         Assert.False(Main.Visible)
+        GetType(NotifyIcon).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main.NotifyIcon_Music, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+        Assert.True(Main.Visible)
     End Sub
 End Class
