@@ -463,8 +463,8 @@ Public Class Form_Config
     Private Sub Button_Delete_Playlist_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Delete_Playlist.Click
         If MessageBox.Show("Are you sure you want to delete the playlist '" & ComboBox_Playlist.Text & "'?", PRG_Name, MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
 
-            ' Deleting the playlist in use stops playback and makes the default playlist current.
-            ' It also forces the rescan on Confirm.
+            ' Deleting the playlist in use stops playback and clears currentPlaylist. It also
+            ' forces the rescan on Confirm.
             If Config_Read("currentPlaylist") = ComboBox_Playlist.Text Then
                 Form_Main.ToolStripMenuItem_Stop_Click(Nothing, Nothing)
                 Call Config_Save("currentPlaylist", "")

@@ -48,8 +48,7 @@ Public Class PlaylistTests
 
     <Fact>
     Public Sub Options_remove_an_entry_and_delete_a_playlist_with_its_files()
-        Dim a As String = Track("a.wav", title:="Song A")
-        IO.File.WriteAllLines(DAT_MP3Dir, {a})
+        IO.File.WriteAllLines(DAT_MP3Dir, {Track("a.wav", title:="Song A")})
         IO.File.WriteAllLines(PLS_Playlist, {"Music", "Rock"})
         Config_Save("currentPlaylist", "Rock")
         Init_Playlist()
