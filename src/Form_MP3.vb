@@ -70,7 +70,7 @@ Public Class Form_MP3
                 '#####
 
             Case Keys.Right                                                                 'Avanzo veloce di 5 secondi
-                If Not MP3_Player Is Nothing Then
+                If Not MP3_Player Is Nothing And Not MP3_PlayerD Is Nothing Then
                     ' Positions are in milliseconds, so 5000 is 5 s. The result is clamped to the
                     ' track length.
                     my_Pos = CLng(MP3_PlayerD.PlayPosition) + 5000
@@ -81,7 +81,7 @@ Public Class Form_MP3
                 '#####
 
             Case Keys.Left                                                                  'Riavvolgo di 5 secondi
-                If Not MP3_Player Is Nothing Then
+                If Not MP3_Player Is Nothing And Not MP3_PlayerD Is Nothing Then
                     my_Pos = CLng(MP3_PlayerD.PlayPosition) - 5000
                     ' Rewinding clamps at 1 ms.
                     If my_Pos < 1 Then my_Pos = 1

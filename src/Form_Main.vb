@@ -73,12 +73,12 @@ Public Class Form_Main
                     Label_Time.Text = Convert.ToInt16(PRV_Volume * 100) & "%"
                     PRV_VolumeShow = 5
                 Case Keys.Right
-                    If MP3_Player Is Nothing Then Exit Sub
+                    If MP3_Player Is Nothing Or MP3_PlayerD Is Nothing Then Exit Sub
                     x_NeW = MP3_PlayerD.PlayPosition + 5000
                     If x_NeW > MP3_PlayerD.PlayLength Then x_NeW = MP3_PlayerD.PlayLength
                     MP3_PlayerD.PlayPosition = x_NeW
                 Case Keys.Left
-                    If MP3_Player Is Nothing Then Exit Sub
+                    If MP3_Player Is Nothing Or MP3_PlayerD Is Nothing Then Exit Sub
                     x_NeW = MP3_PlayerD.PlayPosition - 5000
                     ' Seeking back is clamped to 1 ms, not 0.
                     If x_NeW < 1 Then x_NeW = 1

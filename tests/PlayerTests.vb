@@ -107,6 +107,10 @@ Public Class PlayerTests
         Main.MP3_PlayNext()
         Assert.Equal("bad", DAT_ID3_Name)
         Assert.Contains("ERROR: [MP3_PlayNext:ID3]", IO.File.ReadAllText(DAT_Path & "log.txt"))
+        ' It can't be played either, so seeking has no sound to move.
+        Main.Form_MP3_KeyUp(Main, New KeyEventArgs(Keys.Right))
+        Main.Form_MP3_KeyUp(Main, New KeyEventArgs(Keys.Left))
+        Assert.Null(Main.MP3_PlayerD)
     End Sub
 
     <Fact>
