@@ -601,11 +601,13 @@ Public Class Form_MP3
     Public Sub MP3_PlayNext()
         Dim my_UltraID3 As HundredMilesSoftware.UltraID3Lib.UltraID3
         Dim iTrack As Double
+        Dim my_Wrapped As Boolean = False
 
         'Se non c'è una playlist generale, metto lastPlayed della playlist corrente a 0
         If Config_Read(PLS_Current & "_lastPlayed", PLS_LastPlayed) = "" Then Config_Save(PLS_Current & "_lastPlayed", "0", PLS_LastPlayed, False)
 
         'Controllo WTF
+searchTrack:
         If MP3_Playlist Is Nothing Then
             MP3_Playlist = New System.Collections.ArrayList
         End If
@@ -638,9 +640,9 @@ Public Class Form_MP3
 
             If IO.File.Exists(MP3_Playlist(iTrack - 1)) Then                                'Se il brano esiste,
                 If MP3_Blacklist.Count > 0 Then                                             'se c'è qualcosa nella blacklist
-                    ' BinarySearch needs MP3_Blacklist sorted with the default comparer and
-                    ' holding exact path strings. Any negative result means not found.
-                    If MP3_Blacklist.BinarySearch(MP3_Playlist(iTrack - 1)) <= -1 Then
+                    ' The blacklist keeps the order the songs were blocked in, so it is searched
+                    ' whole for the exact path string.
+                    If Not MP3_Blacklist.Contains(MP3_Playlist(iTrack - 1)) Then
                         Exit Do                                                             'se non è in blacklist, va bene.
                     End If
                 Else
@@ -652,13 +654,15 @@ Public Class Form_MP3
             Application.DoEvents()
         Loop
 
-        ' Past the end of the list, the playlist is rebuilt with shuffle on and playback wraps to
-        ' index 1.
+        ' Past the end of the list, the playlist is rebuilt with shuffle on, which sets lastPlayed
+        ' back to 0, and the new order is searched from its start the same way, once. If nothing
+        ' in it can be played either, playback wraps to index 1.
         If iTrack > MP3_Playlist.Count Then                                                 'Se era l'ultimo,
             DAT_ScanDir = False                                                             'ricarico la playlist precedente o nuova
             DAT_Shuffle = True
             scanPlaylistDirs()
             iTrack = 1                                                                      'e resetto il numero del brano a 1
+            If Not my_Wrapped Then my_Wrapped = True : GoTo searchTrack
         End If
         Config_Save(PLS_Current & "_lastPlayed", iTrack, PLS_LastPlayed, False)             'Salvo il brano corrente come ultimo ascoltato
 

@@ -823,14 +823,16 @@ omitProgram:
     ''' <summary>
     ''' Plays the track after the one stored in "_lastPlayed", skipping files that are missing or
     ''' blacklisted. The stored value is 1-based: a value of n means MP3_Playlist(n - 1) is playing.
-    ''' Past the end of the list it rescans with shuffle and starts again at 1. The engine is
-    ''' created anew for each track.
+    ''' Past the end of the list it rescans with shuffle and searches the new order from its start
+    ''' the same way. The engine is created anew for each track.
     ''' </summary>
     Public Sub MP3_PlayNext()
         Dim MID3 As UltraID3
+        Dim x_Wrapped As Boolean = False
 
         ' Seeding "0" makes the first increment below pick index 0.
         If Config_Read(PLS_Current & "_lastPlayed", PLS_LastPlayed) = "" Then Config_Save(PLS_Current & "_lastPlayed", "0", PLS_LastPlayed)
+searchTrack:
         If MP3_Playlist Is Nothing Then MP3_Playlist = New ArrayList
         If MP3_Playlist.Count = 0 Then
             my_MsgBox("No music found! To add music, simply select the directories in the playlist management (config screen).", MessageBoxIcon.Exclamation)
@@ -880,6 +882,9 @@ omitProgram:
             DAT_Shuffle = True
             scanPlaylistDirs()
             x_NeW = 1
+            ' The shuffle set "_lastPlayed" back to 0, so the new order is searched from its start
+            ' like the old one, once.
+            If Not x_Wrapped Then x_Wrapped = True : GoTo searchTrack
         End If
 
         'No file exists? Then rescan all dirs
