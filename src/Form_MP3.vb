@@ -458,6 +458,7 @@ Public Class Form_MP3
             Timer_MusicInfo.Enabled = False
             MP3_FadeVolume(True)
             MP3_Player.StopAllSounds()
+            MP3_Player.Dispose()
             MP3_Player = Nothing
             If Form_Cover.Visible Then Form_Cover.FadeNow()
             MP3_PlayingFile = ""
@@ -673,6 +674,7 @@ searchTrack:
                 MP3_FadeVolume(True)
             End If
             MP3_Player.StopAllSounds()                                                      'la fermo
+            MP3_Player.Dispose()
             MP3_Player = Nothing
         End If
 
@@ -727,7 +729,7 @@ searchTrack:
 
         my_UltraID3 = Nothing
 
-        ' A fresh engine is made for each track; the previous one was stopped and dropped above.
+        ' A fresh engine is made for each track; the previous one was stopped and disposed above.
         MP3_Player = New IrrKlang.ISoundEngine()                                            'Inizio la riproduzione
         ' irrKlang Play2D(file, playLooped, startPaused): the track plays once and starts at once,
         ' then fades up from 0 to PRV_Volume.

@@ -645,6 +645,7 @@ omitProgram:
             Timer_MusicInfo.Enabled = False
             MP3_FadeVolume()
             MP3_Player.StopAllSounds()
+            MP3_Player.Dispose()
             MP3_Player = Nothing
             If Form_Cover.Visible Then Form_Cover.FadeNow()
             MP3_PlayingFile = ""
@@ -910,6 +911,7 @@ searchTrack:
             ' already faded to 0, this is skipped, so the fade never runs twice.
             If MP3_Player.SoundVolume = 1.0 Then MP3_FadeVolume()
             MP3_Player.StopAllSounds()
+            MP3_Player.Dispose()
             MP3_Player = Nothing
         End If
 

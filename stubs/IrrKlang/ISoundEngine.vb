@@ -3,6 +3,7 @@
 ' the player expects. A file whose length TagLibSharp can't read is not played: Play2D gives
 ' Nothing. Only the members that the program calls are here.
 Public Class ISoundEngine
+    Implements IDisposable
     Private ReadOnly my_Sounds As New List(Of ISound)
 
     Public Property SoundVolume As Double = 1
@@ -32,6 +33,13 @@ Public Class ISoundEngine
         For Each my_Sound As ISound In my_Sounds
             my_Sound.Paused = my_Paused
         Next
+    End Sub
+
+    ''' <summary>
+    ''' Releases the engine: here that stops its sounds.
+    ''' </summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        StopAllSounds()
     End Sub
 
     ''' <summary>
