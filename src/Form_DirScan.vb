@@ -27,31 +27,35 @@ Public Class Form_DirScan
 
         Dim reader As New System.IO.StreamReader(PLS_Playlist)
         Dim line As String = ""
-        Do While reader.EndOfStream = False
+        ' A scan that fails still closes the list and makes the playlist of before current again.
+        Try
+            Do While reader.EndOfStream = False
 
-            'line nur dann setzen, wenn shuffle noch aktuell, ansonsten verwerfen (Meldung abfangen)
-            line = reader.ReadLine
-            ' When DAT_Shuffle_Current is True, every line other than the current playlist is
-            ' blanked and skipped.
-            If curr <> line And DAT_Shuffle_Current = True Then line = ""
+                'line nur dann setzen, wenn shuffle noch aktuell, ansonsten verwerfen (Meldung abfangen)
+                line = reader.ReadLine
+                ' When DAT_Shuffle_Current is True, every line other than the current playlist is
+                ' blanked and skipped.
+                If curr <> line And DAT_Shuffle_Current = True Then line = ""
 
-            If line <> "" Then
-                Dim nextID As String = line
+                If line <> "" Then
+                    Dim nextID As String = line
 
-                Config_Save("currentPlaylist", nextID, "", False, False)
-                Init_Playlist()
+                    Config_Save("currentPlaylist", nextID, "", False, False)
+                    Init_Playlist()
 
-                If DAT_ScanDir = True And File.Exists(DAT_MP3Dir) = True Then ScanMP3Dir()
-                ' ScanMP3Dir can set DAT_Shuffle to True when the track list changed, so this
-                ' check must come after the scan.
-                If DAT_Shuffle = True And File.Exists(DAT_Playlist) = True Then ShuffleMP3()
-            End If
-        Loop
-        reader.Close()
+                    If DAT_ScanDir = True And File.Exists(DAT_MP3Dir) = True Then ScanMP3Dir()
+                    ' ScanMP3Dir can set DAT_Shuffle to True when the track list changed, so this
+                    ' check must come after the scan.
+                    If DAT_Shuffle = True And File.Exists(DAT_Playlist) = True Then ShuffleMP3()
+                End If
+            Loop
+        Finally
+            reader.Close()
 
-        'Auf aktuell zurücksetzen
-        Config_Save("currentPlaylist", curr, "", False, False)
-        Init_Playlist()
+            'Auf aktuell zurücksetzen
+            Config_Save("currentPlaylist", curr, "", False, False)
+            Init_Playlist()
+        End Try
 
         LoadMusicPlaylist()
         LoadMusicBlacklist()
@@ -94,51 +98,54 @@ Public Class Form_DirScan
         Application.DoEvents()
 
 
-        Do While readerdir.EndOfStream = False
-            CurrentDir = readerdir.ReadLine
-            ' Approximates the bytes read as the line length plus 2 for CR LF. For example, a
-            ' 20-character line in a 100-byte file gives 22%.
-            counter += CurrentDir.Length + 2
+        ' A folder that can't be read ends the scan, and both files are still closed.
+        Try
+            Do While readerdir.EndOfStream = False
+                CurrentDir = readerdir.ReadLine
+                ' Approximates the bytes read as the line length plus 2 for CR LF. For example, a
+                ' 20-character line in a 100-byte file gives 22%.
+                counter += CurrentDir.Length + 2
 
-            If CurrentDir <> "" Then
-
-
-                'pattern arrays erstellen 
-                If Directory.Exists(CurrentDir) Then
-                    aearr = d_pattern.Split(";")
+                If CurrentDir <> "" Then
 
 
-                    For Each dir In aearr
-                        'für jedes pattern die datein uaslesn
-                        If blnScansubdirs = True Then
-                            obj = Directory.GetFiles(CurrentDir, dir, SearchOption.AllDirectories)
-                        Else
-                            obj = Directory.GetFiles(CurrentDir, dir, SearchOption.TopDirectoryOnly)
-                        End If
+                    'pattern arrays erstellen 
+                    If Directory.Exists(CurrentDir) Then
+                        aearr = d_pattern.Split(";")
 
-                        If obj.Length > 0 Then
-                            counterAll = counterAll + obj.Length
-                            writerPlaylist.WriteLine(Join(obj, vbCrLf))
-                        End If
-                    Next
-                ElseIf File.Exists(CurrentDir) Then
-                    counterAll = counterAll + 1
-                    writerPlaylist.WriteLine(CurrentDir)
+
+                        For Each dir In aearr
+                            'für jedes pattern die datein uaslesn
+                            If blnScansubdirs = True Then
+                                obj = Directory.GetFiles(CurrentDir, dir, SearchOption.AllDirectories)
+                            Else
+                                obj = Directory.GetFiles(CurrentDir, dir, SearchOption.TopDirectoryOnly)
+                            End If
+
+                            If obj.Length > 0 Then
+                                counterAll = counterAll + obj.Length
+                                writerPlaylist.WriteLine(Join(obj, vbCrLf))
+                            End If
+                        Next
+                    ElseIf File.Exists(CurrentDir) Then
+                        counterAll = counterAll + 1
+                        writerPlaylist.WriteLine(CurrentDir)
+                    End If
                 End If
-            End If
 
-            Label_Scan.Text = "Found " & FormatNumber(counterAll, 0) & " files"
-            Try
-                ' An empty file or a value above 100 throws here, and the bar keeps its last
-                ' value.
-                ProgressBar1.Value = CInt(counter * 100 / readerdir.BaseStream.Length)
-            Catch ex As Exception
-            End Try
-            Application.DoEvents()
-        Loop
-
-        readerdir.Close()
-        writerPlaylist.Close()
+                Label_Scan.Text = "Found " & FormatNumber(counterAll, 0) & " files"
+                Try
+                    ' An empty file or a value above 100 throws here, and the bar keeps its last
+                    ' value.
+                    ProgressBar1.Value = CInt(counter * 100 / readerdir.BaseStream.Length)
+                Catch ex As Exception
+                End Try
+                Application.DoEvents()
+            Loop
+        Finally
+            readerdir.Close()
+            writerPlaylist.Close()
+        End Try
 
 
         'filechange erkennen und shufflereset abfangen
