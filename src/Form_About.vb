@@ -28,7 +28,7 @@ Public Class Form_About
         Try
             ' The window has no border, so a 1-pixel black frame is drawn; Width - 1 and Height -
             ' 1 keep the right and bottom edges visible.
-            e.Graphics.DrawRectangle(New Pen(Color.Black, 1), New Rectangle(0, 0, Width - 1, Height - 1))
+            e.Graphics.DrawRectangle(Pens.Black, New Rectangle(0, 0, Width - 1, Height - 1))
         Catch ex As Exception
         End Try
     End Sub

@@ -223,7 +223,7 @@ Public Class Form_DirScan
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         Try
-            e.Graphics.DrawRectangle(New Pen(Color.Black, 1), New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+            e.Graphics.DrawRectangle(Pens.Black, New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
         Catch ex As Exception
         End Try
     End Sub

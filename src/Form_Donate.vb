@@ -11,7 +11,7 @@ Public Class Form_Donate
 
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         Try
-            e.Graphics.DrawRectangle(New Pen(Color.Black, 1), New Rectangle(0, 0, Width - 1, Height - 1))
+            e.Graphics.DrawRectangle(Pens.Black, New Rectangle(0, 0, Width - 1, Height - 1))
         Catch ex As Exception
         End Try
     End Sub

@@ -24,7 +24,7 @@ Public Class Form_Help
 
         ' Width - 1 and Height - 1 keep the right and bottom edges inside the form: at 478 wide,
         ' the last column is x = 477.
-        e.Graphics.DrawRectangle(New Pen(Color.Black, 1), New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+        e.Graphics.DrawRectangle(Pens.Black, New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
 
     End Sub
 

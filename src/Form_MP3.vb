@@ -751,7 +751,7 @@ searchTrack:
 
     Protected Overloads Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         ' This code creates the thin black line around my form.
-        e.Graphics.DrawRectangle(New Pen(Color.Black, 1), New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+        e.Graphics.DrawRectangle(Pens.Black, New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
     End Sub
 
     ''' <summary>

@@ -1001,7 +1001,7 @@ searchTrack:
     ''' </summary>
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         Try
-            e.Graphics.DrawRectangle(New System.Drawing.Pen(Color.Black, 1), New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+            e.Graphics.DrawRectangle(Pens.Black, New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
         Catch ex As Exception
         End Try
     End Sub

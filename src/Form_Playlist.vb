@@ -82,7 +82,7 @@ Public Class Form_Playlist
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         Try
-            e.Graphics.DrawRectangle(New Pen(Color.Black, 1), New Rectangle(0, 0, Me.Width - 1, Me.Height - 1)) ' // Draw black border around background
+            e.Graphics.DrawRectangle(Pens.Black, New Rectangle(0, 0, Me.Width - 1, Me.Height - 1)) ' // Draw black border around background
 
         Catch ex As Exception
         End Try
