@@ -287,10 +287,9 @@ Public Class Form_MP3
                 PRV_VolumeShow = 0
 
                 ' PlayLength and PlayPosition are in milliseconds. Example: 245000 and 65000 give
-                ' 180 s, shown as "03:00". Only Minutes and Seconds are shown, so hours are
-                ' dropped.
+                ' 180 s, shown as "03:00". Hours are counted in the minutes: 4500 s shows "75:00".
                 Dim ts As New TimeSpan(0, 0, CInt((MP3_PlayerD.PlayLength / 1000) - (MP3_PlayerD.PlayPosition / 1000)))
-                Label_Time.Text = Strings.Right("0" & ts.Minutes, 2) & ":" & Strings.Right("0" & ts.Seconds, 2)
+                Label_Time.Text = Format(Int(ts.TotalMinutes), "00") & ":" & Strings.Right("0" & ts.Seconds, 2)
 
             End If
 

@@ -480,7 +480,7 @@ omitProgram:
                         ' example, a length of 200000 and a position of 65000 give 135 s, shown as
                         ' "02:15".
                         x = New TimeSpan(0, 0, CInt(MP3_PlayerD.PlayLength / 1000 - MP3_PlayerD.PlayPosition / 1000))
-                        time = x.Minutes.ToString.PadLeft(2, "0"c) & ":" & x.Seconds.ToString.PadLeft(2, "0"c)
+                        time = Int(x.TotalMinutes).ToString.PadLeft(2, "0"c) & ":" & x.Seconds.ToString.PadLeft(2, "0"c)
                         If time <> Label_Time.Text Then Label_Time.Text = time
                     Catch ex As Exception
                         Label_Time.Text = "??:??"
