@@ -192,9 +192,8 @@ Public Class Form_DirScan
         Dim iinitial As Double = arrPlaylist.Count
 
         While arrPlaylist.Count <> 0
-            ' Rounds to the nearest index, so it always lies between 0 and Count-1. For example,
-            ' 0.6 with 3 items gives 1.2, which becomes 1.
-            randindex = Convert.ToInt64(MyShuffle.NextDouble * (arrPlaylist.Count - 1))
+            ' Each remaining index, 0 to Count-1, is equally likely.
+            randindex = MyShuffle.Next(arrPlaylist.Count)
 
             ProgressCount += 1
 
