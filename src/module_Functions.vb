@@ -274,6 +274,7 @@ Module Module_Functions
             Form_DirScan.Show()
             Form_DirScan.Dispose()
             Form_DirScan.Close()
+            Return (True)
         Catch ex As Exception
             Return (False)
         End Try
