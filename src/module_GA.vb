@@ -16,10 +16,13 @@ Module Module_GA
             "&utmn=" & str_RND & "&utmhn=" & GA_Domain & "&utmcs=UTF-8&utmsr=-&utmsc=-&utmul=en-us&utmje=0&utmfl=-&utmdt=-&utmhid=" & rnd_RND.Next(1000000000) & "&utmr=-&utmp=" & Web.HttpUtility.UrlEncode(my_Page) & _
             "&utmac=" & GA_ID & "&utmcc=__utma%3D1." & str_RND & "." & int_UTM & "." & int_UTM & "." & int_UTM & ".2%3B%2B__utmz%3D1." & int_UTM & ".1.1.utmcsr%3D(direct)%7Cutmccn%3D(direct)%7Cutmcmd%3D(none)%3B"
             Try
+                ' Counted here, before the next send checks the limit; the thread counts itself off.
+                Threading.Interlocked.Increment(GA_Active_Threads)
                 Dim Thread_GA As New Threading.Thread(AddressOf GA_Thread)
                 Thread_GA.Priority = Threading.ThreadPriority.Normal
                 Thread_GA.Start(Main_URL)
             Catch ex As Exception
+                Threading.Interlocked.Decrement(GA_Active_Threads)
                 Update_LOG("[ERROR] GA_Send.Thread(" & my_Page & "): " & ex.Message, False, "", False)
             End Try
         Catch ex As Exception
@@ -79,31 +82,31 @@ Module Module_GA
     Private Sub GA_Thread(ByVal my_URL As String)
         Try
             Dim i As Integer = 0
-            GA_Active_Threads += 1
             'Iniciamos petición
             While True
                 If PRG_Exit Then Exit Sub
                 i += 1
-                Dim my_WEBCLIENT As New System.Net.WebClient
-                Dim my_DATA As Byte() = Nothing
-                my_WEBCLIENT.Headers.Add(Net.HttpRequestHeader.UserAgent, "Mozilla/5.0 (Windows NT 6.1; WOW64) AppleWebKit/537.36 (KHTML, like Gecko) Chrome/34.0.1847.116 Safari/537.36")
-                Try
-                    my_DATA = my_WEBCLIENT.DownloadData(my_URL)
-                Catch ex As Exception
-                    ' Classifies failures by searching the exception message text for the status
-                    ' code.
-                    If ex.Message.Contains("404") Then Throw New Exception("404 not found") Else If ex.Message.Contains("503") Then Throw New Exception("503 too many requests") Else If ex.Message.Contains("407") Then Exit While
-                End Try
-                If my_DATA IsNot Nothing Then Exit While
-                If i > 2 Then Throw New Exception("timeout")
-                Threading.Thread.Sleep(500)
-                Application.DoEvents()
+                Using my_WEBCLIENT As New System.Net.WebClient
+                    Dim my_DATA As Byte() = Nothing
+                    my_WEBCLIENT.Headers.Add(Net.HttpRequestHeader.UserAgent, "Mozilla/5.0 (Windows NT 6.1; WOW64) AppleWebKit/537.36 (KHTML, like Gecko) Chrome/34.0.1847.116 Safari/537.36")
+                    Try
+                        my_DATA = my_WEBCLIENT.DownloadData(my_URL)
+                    Catch ex As Exception
+                        ' Classifies failures by searching the exception message text for the status
+                        ' code.
+                        If ex.Message.Contains("404") Then Throw New Exception("404 not found") Else If ex.Message.Contains("503") Then Throw New Exception("503 too many requests") Else If ex.Message.Contains("407") Then Exit While
+                    End Try
+                    If my_DATA IsNot Nothing Then Exit While
+                    If i > 2 Then Throw New Exception("timeout")
+                    Threading.Thread.Sleep(500)
+                    Application.DoEvents()
+                End Using
             End While
             'Acabamos de forma satisfactoria
-            GA_Active_Threads -= 1
+            Threading.Interlocked.Decrement(GA_Active_Threads)
         Catch ex As Exception
             Update_LOG("ERROR [GA_Thread(" & my_URL & ")] [" & ex.Message & "] " & ex.StackTrace, False, "", False)
-            GA_Active_Threads -= 1
+            Threading.Interlocked.Decrement(GA_Active_Threads)
         End Try
     End Sub
 
