@@ -146,10 +146,9 @@ Public Class Form_MP3
 
         Label_Music.BackColor = Color.Transparent                                           'Imposta le etichette come sfondo:
 
-        ' positionX goes into pos_Right and positionY into pos_Left. Stored values must parse as
-        ' Int16.
-        Dim pos_Right As String = Config_Read("positionX", "")                              'Legge la posizione della finestra
-        Dim pos_Left As String = Config_Read("positionY", "")
+        ' Stored values must parse as Int16.
+        Dim pos_X As String = Config_Read("positionX", "")                                  'Legge la posizione della finestra
+        Dim pos_Y As String = Config_Read("positionY", "")
 
         ' Only "N" and "M" are matched. "E", written by the enlarged menu item, or no value at all
         ' gives the max width.
@@ -163,12 +162,12 @@ Public Class Form_MP3
         ' The width must be set here because the location checks below use Me.Width.
         setWindowSize()
 
-        If pos_Right = "" Or pos_Left = "" Then                                             'Se è la prima volta che apre il programma e la config
+        If pos_X = "" Or pos_Y = "" Then                                                    'Se è la prima volta che apre il programma e la config
             ' On first run the bar goes 80 px in from the right edge of the primary work area and
             ' 2 px from the top.
             Me.Location = New Point(Screen.PrimaryScreen.WorkingArea.Width - Me.Width - 80, 2) 'non esiste, allora mette il programma nell'angolo alto a destra
         Else
-            Me.Location = New Point(Convert.ToInt16(pos_Right), Convert.ToInt16(pos_Left))
+            Me.Location = New Point(Convert.ToInt16(pos_X), Convert.ToInt16(pos_Y))
         End If
 
         ' Only the right and bottom edges are pulled back into the primary work area here.
