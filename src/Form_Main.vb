@@ -1006,7 +1006,7 @@ searchTrack:
         End Try
     End Sub
 
-    Private Sub IMG_Hide_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IMG_BlockSong.Click
+    Private Sub IMG_BlockSong_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IMG_BlockSong.Click
         Dim WRT As StreamWriter
 
         If Not MP3_Player Is Nothing Then
