@@ -5,7 +5,7 @@ Public Class Form_Cover
     Private Sub Form_Cover_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
         ' Key presses are passed to the main form's handler, so its shortcuts keep working while
         ' this window has focus.
-        Form_Main.Form_MP3_KeyUp(sender, e)
+        Form_Main.Form_Main_KeyUp(sender, e)
     End Sub
 
     '*** Load form and set location

@@ -36,7 +36,7 @@ Public Class Form_Main
     ''' them has focus. Ctrl with Right or Left changes track. Without Ctrl, Up and Down change the
     ''' volume in steps of 0.1, clamped to 0 to 1, and Right and Left seek 5000 ms.
     ''' </summary>
-    Public Sub Form_MP3_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp, IMG_Play.KeyUp, IMG_Pause.KeyUp, IMG_Stop.KeyUp, IMG_Next.KeyUp, IMG_Prg.KeyUp, IMG_Playlist.KeyUp
+    Public Sub Form_Main_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp, IMG_Play.KeyUp, IMG_Pause.KeyUp, IMG_Stop.KeyUp, IMG_Next.KeyUp, IMG_Prg.KeyUp, IMG_Playlist.KeyUp
         Dim x_NeW As Double = 0
         Dim myComputer As New Microsoft.VisualBasic.Devices.Computer
 
@@ -103,7 +103,7 @@ Public Class Form_Main
         End If
     End Sub
 
-    Private Sub Form_MP3_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Form_Main_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Global
         Dim x_GLB As String = ""
         Dim y_GLB As String = ""
@@ -735,7 +735,7 @@ omitProgram:
         Timer_POS.Enabled = True
     End Sub
 
-    Private Sub Form_MP3_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown, IMG_Prg.MouseDown, Label_Time.MouseDown, Label_Music.MouseDown
+    Private Sub Form_Main_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown, IMG_Prg.MouseDown, Label_Time.MouseDown, Label_Music.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ' The grab offset keeps the same point of the bar under the cursor while dragging.
             PRV_DeltaX = Cursor.Position.X - Me.Location.X
@@ -744,10 +744,10 @@ omitProgram:
         End If
     End Sub
 
-    Private Sub Form_MP3_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp, IMG_Prg.MouseUp, Label_Time.MouseUp, Label_Music.MouseUp
+    Private Sub Form_Main_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp, IMG_Prg.MouseUp, Label_Time.MouseUp, Label_Music.MouseUp
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Timer_POS.Enabled = False
-            ' The position is saved only on release. Form_MP3_Load reads it back through Int16.
+            ' The position is saved only on release. Form_Main_Load reads it back through Int16.
             Config_Save("positionX", Me.Location.X.ToString)
             Config_Save("positionY", Me.Location.Y.ToString)
         End If

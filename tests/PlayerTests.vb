@@ -45,7 +45,7 @@ Public Class PlayerTests
     <Fact>
     Public Sub Play_pause_resume_and_stop()
         Playlist({Track("a.wav", title:="Song A")})
-        Main.Form_MP3_KeyUp(Main, New KeyEventArgs(Keys.Space))
+        Main.Form_Main_KeyUp(Main, New KeyEventArgs(Keys.Space))
         Assert.False(Main.MP3_PlayerD.Paused)
 
         Main.ToolStripMenuItem_Pause.PerformClick()
@@ -65,18 +65,18 @@ Public Class PlayerTests
     Public Sub Keys_change_the_volume_and_seek()
         Playlist({Track("a.wav", 60)})
         Main.MP3_PlayNext()
-        Main.Form_MP3_KeyUp(Main, New KeyEventArgs(Keys.Down))
+        Main.Form_Main_KeyUp(Main, New KeyEventArgs(Keys.Down))
         Assert.Equal(0.9, Main.MP3_Player.SoundVolume, 3)
         Assert.Equal("90%", Main.Label_Time.Text)
-        Main.Form_MP3_KeyUp(Main, New KeyEventArgs(Keys.Up))
-        Main.Form_MP3_KeyUp(Main, New KeyEventArgs(Keys.Up))
+        Main.Form_Main_KeyUp(Main, New KeyEventArgs(Keys.Up))
+        Main.Form_Main_KeyUp(Main, New KeyEventArgs(Keys.Up))
         Assert.Equal(1.0, Main.MP3_Player.SoundVolume, 3)
 
         Dim before As Long = Main.MP3_PlayerD.PlayPosition
-        Main.Form_MP3_KeyUp(Main, New KeyEventArgs(Keys.Right))
+        Main.Form_Main_KeyUp(Main, New KeyEventArgs(Keys.Right))
         Assert.InRange(Main.MP3_PlayerD.PlayPosition, before + 5000, before + 5500)
-        Main.Form_MP3_KeyUp(Main, New KeyEventArgs(Keys.Left))
-        Main.Form_MP3_KeyUp(Main, New KeyEventArgs(Keys.Left))
+        Main.Form_Main_KeyUp(Main, New KeyEventArgs(Keys.Left))
+        Main.Form_Main_KeyUp(Main, New KeyEventArgs(Keys.Left))
         Assert.InRange(Main.MP3_PlayerD.PlayPosition, 1, 500)
     End Sub
 
@@ -108,8 +108,8 @@ Public Class PlayerTests
         Assert.Equal("bad", DAT_ID3_Name)
         Assert.Contains("ERROR: [MP3_PlayNext:ID3]", IO.File.ReadAllText(DAT_Path & "log.txt"))
         ' It can't be played either, so seeking has no sound to move.
-        Main.Form_MP3_KeyUp(Main, New KeyEventArgs(Keys.Right))
-        Main.Form_MP3_KeyUp(Main, New KeyEventArgs(Keys.Left))
+        Main.Form_Main_KeyUp(Main, New KeyEventArgs(Keys.Right))
+        Main.Form_Main_KeyUp(Main, New KeyEventArgs(Keys.Left))
         Assert.Null(Main.MP3_PlayerD)
     End Sub
 
