@@ -69,8 +69,8 @@ Public Class Form_DirScan
     ''' </summary>
     Public Function ScanMP3Dir() As Boolean
         Dim d_pattern As String = "" 'browse pattern
-        Dim dir As String
-        Dim obj() As String
+        Dim pattern As String
+        Dim files() As String
 
         Dim CurrentPlaylist As String = ""
         If File.Exists(DAT_Playlist) Then
@@ -82,8 +82,8 @@ Public Class Form_DirScan
         Dim readerdir As New StreamReader(DAT_MP3Dir)
         Dim writerPlaylist As New StreamWriter(DAT_Playlist, False)
 
-        Dim aearr As String()
-        obj = Nothing
+        Dim patterns As String()
+        files = Nothing
 
         Dim blnScansubdirs As Boolean = False
         Dim CurrentDir As String = ""
@@ -91,7 +91,7 @@ Public Class Form_DirScan
         Dim counterAll As Double = 0
 
         d_pattern = "*.mp3;*.ogg;*.wav;*.mod;*.it;*.xm;*.s3d;*.flac"
-        dir = ""
+        pattern = ""
         If Config_Read("scanSubdirs", "", False) = "Y" Then blnScansubdirs = True
 
         Label_Scan.Text = "(Playlist " & PLS_Current & ") scanning directories..."
@@ -111,20 +111,20 @@ Public Class Form_DirScan
 
                     'pattern arrays erstellen 
                     If Directory.Exists(CurrentDir) Then
-                        aearr = d_pattern.Split(";")
+                        patterns = d_pattern.Split(";")
 
 
-                        For Each dir In aearr
+                        For Each pattern In patterns
                             'für jedes pattern die datein uaslesn
                             If blnScansubdirs = True Then
-                                obj = Directory.GetFiles(CurrentDir, dir, SearchOption.AllDirectories)
+                                files = Directory.GetFiles(CurrentDir, pattern, SearchOption.AllDirectories)
                             Else
-                                obj = Directory.GetFiles(CurrentDir, dir, SearchOption.TopDirectoryOnly)
+                                files = Directory.GetFiles(CurrentDir, pattern, SearchOption.TopDirectoryOnly)
                             End If
 
-                            If obj.Length > 0 Then
-                                counterAll = counterAll + obj.Length
-                                writerPlaylist.WriteLine(Join(obj, vbCrLf))
+                            If files.Length > 0 Then
+                                counterAll = counterAll + files.Length
+                                writerPlaylist.WriteLine(Join(files, vbCrLf))
                             End If
                         Next
                     ElseIf File.Exists(CurrentDir) Then
