@@ -38,9 +38,7 @@ Public Class Form_DirScan
                 If curr <> line And DAT_Shuffle_Current = True Then line = ""
 
                 If line <> "" Then
-                    Dim nextID As String = line
-
-                    Config_Save("currentPlaylist", nextID, "", False, False)
+                    Config_Save("currentPlaylist", line, "", False, False)
                     Init_Playlist()
 
                     If DAT_ScanDir = True And File.Exists(DAT_MP3Dir) = True Then ScanMP3Dir()
