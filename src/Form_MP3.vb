@@ -52,7 +52,7 @@ Public Class Form_MP3
                     PRV_Volume = MP3_Player.SoundVolume + 0.1
                     If PRV_Volume > 1 Then PRV_Volume = 1
                     MP3_Player.SoundVolume() = PRV_Volume
-                    Label_Time.Text = CInt(Convert.ToInt16(PRV_Volume * 100)) & "%"
+                    Label_Time.Text = Convert.ToInt16(PRV_Volume * 100) & "%"
                     PRV_VolumeShow = 5
                 End If
 
@@ -63,7 +63,7 @@ Public Class Form_MP3
                     PRV_Volume = MP3_Player.SoundVolume() - 0.1
                     If PRV_Volume < 0 Then PRV_Volume = 0
                     MP3_Player.SoundVolume() = PRV_Volume
-                    Label_Time.Text = CInt(Convert.ToInt16(PRV_Volume * 100)) & "%"
+                    Label_Time.Text = Convert.ToInt16(PRV_Volume * 100) & "%"
                     PRV_VolumeShow = 5
                 End If
 

@@ -56,7 +56,7 @@ Public Class Form_Playlist
         ' Reloading happens only when the chosen playlist differs; otherwise only the next track
         ' plays.
         If PLS_Current <> ComboBox_Playlist.Text Then
-            Config_Save("currentPlaylist", ComboBox_Playlist.Text.ToString, "", False, False)
+            Config_Save("currentPlaylist", ComboBox_Playlist.Text, "", False, False)
 
             Init_Playlist()
 
