@@ -19,7 +19,7 @@ Public Class Form_MP3
 
     Dim FRM_MousePos As Point                                                               'Salva la posizione del mouse all'interno della finestra, per il drag&drop
     Public FRM_Height As Integer = 20
-    Public FRM_Width As Integer = 600
+    Public FRM_Width As Integer = FRM_WidthMax
 
     Public COVER_PictureFrames As HundredMilesSoftware.UltraID3Lib.ID3FrameCollection
     Public COVER_CurrentPictureFrame As HundredMilesSoftware.UltraID3Lib.ID3PictureFrame

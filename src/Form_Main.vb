@@ -21,7 +21,7 @@ Public Class Form_Main
     ''' Timer_MP3 ticks left during which Label_Time keeps showing the volume percentage.
     ''' </summary>
     Private PRV_VolumeShow As Integer
-    Public FRM_Height As Integer = 20, FRM_Width As Integer = 600
+    Public FRM_Height As Integer = 20, FRM_Width As Integer = FRM_WidthMax
     ''' <summary>
     ''' The cursor offset from the form's corner at the start of a drag.
     ''' </summary>
